@@ -65,6 +65,7 @@ Partial Class CashOut_Page_CashOut_Group
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Defaultconn = Dbutil.EstablishConnection(DefaultIPAddress, defaultdbname)
         If IsPostBack = False Then
+            Add_LangData_In_DropDown(0)
             Dim DtbSearch As New DataTable
             ' The first load lists with status 0.
             DtbSearch = ClsCash.Search_CashOutProductDept(Defaultconn, 0)

@@ -1,0 +1,2 @@
+Public Class ClsFunction
+End Class
