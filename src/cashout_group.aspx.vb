@@ -92,8 +92,8 @@ Partial Class CashOut_Page_CashOut_Group
             ' The row position is stored in TabIndex. The click handlers use it to index both
             ' DataKeys and Rows, so both lists must keep the same order as the bound rows.
             ImgDelete.CommandArgument = Index.ToString()
-            ImgDelete.TabIndex = Index.ToString()
-            ImgUpdate.TabIndex = Index.ToString()
+            ImgDelete.TabIndex = Index
+            ImgUpdate.TabIndex = Index
             ImgUpdate.CommandArgument = Index.ToString()
             Index += 1
         End If
@@ -130,7 +130,7 @@ Partial Class CashOut_Page_CashOut_Group
         Dim LblProCode As Label
         Dim ScriptText As String
 
-        ProID = Me.GrViewCashOutGroup.DataKeys(sender.tabindex).Value.ToString()
+        ProID = Me.GrViewCashOutGroup.DataKeys(sender.tabindex).Value
 
         ' The code is read before the grid is rebound, so the message names the deleted row.
         LblProCode = CType(Me.GrViewCashOutGroup.Rows(sender.tabindex).FindControl("LblProductDeptCode"), Label)
