@@ -50,9 +50,7 @@ Partial Class CashOut_Page_CashOut_Group
         End Select
     End Sub
     Public Sub Search_And_Add_Data_In_Gridview(ByVal StatusID As Integer)
-        Dim DtbSearch As New DataTable
-        DtbSearch = ClsCash.Search_CashOutProductDept(Defaultconn, StatusID)
-        GrViewCashOutGroup.DataSource = DtbSearch
+        GrViewCashOutGroup.DataSource = ClsCash.Search_CashOutProductDept(Defaultconn, StatusID)
         GrViewCashOutGroup.DataBind()
     End Sub
     Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
@@ -66,10 +64,8 @@ Partial Class CashOut_Page_CashOut_Group
         Defaultconn = Dbutil.EstablishConnection(DefaultIPAddress, defaultdbname)
         If IsPostBack = False Then
             Add_LangData_In_DropDown(0)
-            Dim DtbSearch As New DataTable
             ' The first load lists with status 0.
-            DtbSearch = ClsCash.Search_CashOutProductDept(Defaultconn, 0)
-            GrViewCashOutGroup.DataSource = DtbSearch
+            GrViewCashOutGroup.DataSource = ClsCash.Search_CashOutProductDept(Defaultconn, 0)
             GrViewCashOutGroup.DataBind()
         End If
     End Sub
@@ -143,8 +139,6 @@ Partial Class CashOut_Page_CashOut_Group
     End Sub
     Protected Sub BtnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         Dim ProID As Integer
-        Dim ProCode, ProName As String
-        Dim Cash, OrderPos As Integer
         Dim ScriptText As String
         If TxtProCode.Text = "" Then
             ScriptText = "<script>alert('กรุณาใส่ รหัสหมวด Cash ')</script>"
