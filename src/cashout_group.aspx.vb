@@ -169,7 +169,7 @@ Partial Class CashOut_Page_CashOut_Group
                 End If
                 ClsCash.Insert_ProductDept(Defaultconn, ProID, TxtProCode.Text, TxtProName.Text, DdlCash.SelectedValue, TxtOrdering.Text)
             Case "Update"
-                ProID = Session("ProId")
+                ProID = Session("ProID")
                 If TxtOrdering.Text = "" Then
                     TxtOrdering.Text = "0"
                 End If
